@@ -78,15 +78,15 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Adds a trailing backslash unless one is already there, so a root such as C:\ does not get
-    ''' two. gValue must not be empty, or Substring gets a negative start.
+    ''' Adds a trailing directory separator unless one is already there, so a root such as C:\ does
+    ''' not get two. gValue must not be empty, or Substring gets a negative start.
     ''' </summary>
     Private Function z_gGetSlash(ByVal gValue As String) As String
 
-        If gValue.Substring(gValue.Length - 1, 1) = "\" Then
+        If gValue.Substring(gValue.Length - 1, 1) = Path.DirectorySeparatorChar Then
             Return gValue
         Else
-            Return gValue & "\"
+            Return gValue & Path.DirectorySeparatorChar
         End If
 
     End Function
@@ -145,8 +145,8 @@ Public Class frmMain
             gIterator += 1
             gNewDirectory = z_gGetSlash(gdirectory) & "Resized" & gIterator.ToString
         Loop
-        ' File names are appended directly at save time, so the path must end in a backslash.
-        gNewDirectory = gNewDirectory & "\"
+        ' File names are appended directly at save time, so the path must end in a separator.
+        gNewDirectory = gNewDirectory & Path.DirectorySeparatorChar
 
         gPictures = Directory.GetFiles(gdirectory)
 
