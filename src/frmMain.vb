@@ -267,14 +267,14 @@ Public Class frmMain
     Private Sub InstallContext()
         Dim regKey As Microsoft.Win32.RegistryKey
 
-        regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\", True)
+        regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell", True)
 
         ' Errors here are ignored. Without write access the menu entry is simply not added.
         Try
             regKey.CreateSubKey("Resize all pictures...")
-            regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...\", True)
+            regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...", True)
             regKey.CreateSubKey("command")
-            regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...\command\", True)
+            regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...\command", True)
             regKey.SetValue("", Chr(34) & Application.ExecutablePath.ToString & Chr(34) & " /c " & Chr(34) & "%1" & Chr(34))
             regKey.Close()
         Catch ex As Exception
@@ -291,7 +291,7 @@ Public Class frmMain
         Dim regKey As Microsoft.Win32.RegistryKey
 
         'create a folder for the software in registry if one doesnt exist
-        regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\", True)
+        regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
         Try
             regKey.CreateSubKey(Application.ProductName)
         Catch ex As Exception
