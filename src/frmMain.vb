@@ -365,9 +365,9 @@ Public Class frmMain
 
         InstallContext()
 
-        ' The first entry is the program path.
+        ' The first entry is the program path, which is skipped: it may itself begin with /c or /i.
         Dim CmdArgs() As String = Environment.GetCommandLineArgs
-        For Each CmdLine In CmdArgs
+        For Each CmdLine In CmdArgs.Skip(1)
             ' The argument after /c is the folder to resize. End then quits before the form is
             ' ever shown.
             If gOptionC Then
