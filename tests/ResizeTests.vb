@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class ResizeTests
 
     Private Const Complete As String = "Resizing complete"
@@ -96,7 +94,7 @@ Public Class ResizeTests
 
     <Fact>
     Public Sub SwitchCResizesTheFolderWithTheSavedSizesAndExits()
-        Dim product = GetType(frmMain).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyProductAttribute), False).Cast(Of Reflection.AssemblyProductAttribute).Single().Product
+        Dim product = GetType(frmMain).Assembly.GetCustomAttributes(GetType(AssemblyProductAttribute), False).Cast(Of AssemblyProductAttribute).Single().Product
         Using saved = Registry.LocalMachine.CreateSubKey("Software\" & product)
             saved.SetValue("PortraitWidth", "0")
             saved.SetValue("PortraitHeight", "100")

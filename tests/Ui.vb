@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the program's windows as a user would: finds controls by name, clicks buttons and answers
 ''' the modal windows (message boxes, the folder dialog) that a click opens.
