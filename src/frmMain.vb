@@ -267,10 +267,9 @@ Public Class frmMain
     Private Sub InstallContext()
         Dim regKey As Microsoft.Win32.RegistryKey
 
-        regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell", True)
-
         ' Errors here are ignored. Without write access the menu entry is simply not added.
         Try
+            regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell", True)
             regKey.CreateSubKey("Resize all pictures...")
             regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...", True)
             regKey.CreateSubKey("command")
@@ -291,8 +290,8 @@ Public Class frmMain
         Dim regKey As Microsoft.Win32.RegistryKey
 
         'create a folder for the software in registry if one doesnt exist
-        regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
         Try
+            regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
             regKey.CreateSubKey(Application.ProductName)
         Catch ex As Exception
 

@@ -92,6 +92,15 @@ Public Class ResizeTests
         Assert.Equal("""" & GetType(frmMain).Assembly.Location & """ /c ""%1""", command.GetValue(""))
     End Sub
 
+    ''' <summary>The message box is the program's only window: answers it until the program exits.</summary>
+    Private Shared Sub AnswerUntilExit(program As Process)
+        For attempt = 1 To 60
+            If program.WaitForExit(1000) Then Exit For
+            Process.Start("xdotool", "search --name ""^Picture Resizer$"" windowfocus key Return").WaitForExit()
+        Next
+        Assert.True(program.HasExited)
+    End Sub
+
     <Fact>
     Public Sub SwitchCResizesTheFolderWithTheSavedSizesAndExits()
         Dim product = GetType(frmMain).Assembly.GetCustomAttributes(GetType(AssemblyProductAttribute), False).Cast(Of AssemblyProductAttribute).Single().Product
@@ -102,15 +111,29 @@ Public Class ResizeTests
             saved.SetValue("LandscapeHeight", "0")
         End Using
         Dim folder = FolderWithPictures()
-        Dim program = RunProgram("/c """ & folder & """")
-        ' The message box is the program's only window: answer it until the program exits.
-        For attempt = 1 To 60
-            If program.WaitForExit(1000) Then Exit For
-            Process.Start("xdotool", "search --name ""^Picture Resizer$"" windowfocus key Return").WaitForExit()
-        Next
-        Assert.True(program.HasExited)
+        AnswerUntilExit(RunProgram("/c """ & folder & """"))
         Assert.Equal(New Size(100, 75), SizeOf(Path.Combine(folder, "Resized", "land.jpg")))
         Assert.Equal(New Size(75, 100), SizeOf(Path.Combine(folder, "Resized", "port.png")))
+    End Sub
+
+    <Fact>
+    Public Sub SwitchCRunsForAUserWhoMayNotWriteTheRegistry()
+        ' The user nobody runs a copy of the program, with a registry in a folder only root may write.
+        Dim copy = NewFolder(), folder = FolderWithPictures()
+        For Each file In Directory.GetFiles(Path.GetDirectoryName(GetType(frmMain).Assembly.Location))
+            IO.File.Copy(file, Path.Combine(copy, Path.GetFileName(file)))
+        Next
+        Dim display = Path.Combine(copy, "Xauthority")
+        IO.File.Copy(Environment.GetEnvironmentVariable("XAUTHORITY"), display)
+        Process.Start("chmod", "-R a+rwX """ & copy & """ """ & folder & """").WaitForExit()
+        Dim program = Process.Start(New ProcessStartInfo("runuser", String.Format(
+            "-u nobody -- env XAUTHORITY=""{0}"" MONO_REGISTRY_PATH=""{1}"" mono ""{2}"" /c ""{3}""",
+            display, Path.Combine(NewFolder(), "registry"), Path.Combine(copy, "PictureResizer.exe"), folder)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output = program.StandardOutput.ReadToEndAsync()
+        AnswerUntilExit(program)
+        Assert.Equal({"land.jpg", "port.png"}, Directory.GetFiles(Path.Combine(folder, "Resized")).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
+        Assert.DoesNotContain("SecurityException", output.Result)
     End Sub
 
 End Class
