@@ -57,8 +57,13 @@ Public Class frmMain
                 Or Path.GetExtension(gPicture).ToUpper = ".TIFF" _
                 Or Path.GetExtension(gPicture).ToUpper = ".PNG" _
                 Or Path.GetExtension(gPicture).ToUpper = ".GIF" Then
-                    ' The image is disposed once it is added, so the file is not held open.
-                    gNewImage = Image.FromFile(gPicture, False)
+                    ' The image is disposed once it is added, so the file is not held open. A file
+                    ' that can't be read as a picture is left out.
+                    Try
+                        gNewImage = Image.FromFile(gPicture, False)
+                    Catch ex As Exception
+                        Continue For
+                    End Try
                     ImageList.Images.Add(gNewImage)
                     lstItem = New ListViewItem
                     ' ImageList is never cleared, so the index is taken from the count right after
@@ -162,7 +167,13 @@ Public Class frmMain
             Or Path.GetExtension(gPicture).ToUpper = ".PNG" _
             Or Path.GetExtension(gPicture).ToUpper = ".GIF" Then
 
-                gImage = New Bitmap(gPicture)
+                ' A file that can't be read as a picture is skipped.
+                Try
+                    gImage = New Bitmap(gPicture)
+                Catch ex As Exception
+                    ProgressBar.Value += 1
+                    Continue For
+                End Try
 
                 gInputWidth = gImage.Width
                 gInputHeight = gImage.Height

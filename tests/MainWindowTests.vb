@@ -46,6 +46,7 @@ Public Class MainWindowTests
         SavePicture(Path.Combine(folder, "a.jpg"), 40, 30, ImageFormat.Jpeg)
         SavePicture(Path.Combine(folder, "b.PNG"), 30, 40, ImageFormat.Png)
         File.WriteAllText(Path.Combine(folder, "c.txt"), "not a picture")
+        File.WriteAllText(Path.Combine(folder, "d.jpg"), "not a picture")
         Using main = ShowMain()
             Find(Of TextBox)(main, "txtDirectory").Text = folder
             Find(Of CheckBox)(main, "cbPreview").Checked = True

@@ -21,6 +21,7 @@ Public Class ResizeTests
     <Fact>
     Public Sub GoResizesEveryPictureIntoANewResizedFolder()
         Dim folder = FolderWithPictures()
+        File.WriteAllText(Path.Combine(folder, "damaged.gif"), "not a picture")
         Assert.Equal({Complete}, Go(folder, 0, 200, 200, 0))
         Dim resized = Path.Combine(folder, "Resized")
         Assert.Equal({"land.jpg", "port.png"}, Directory.GetFiles(resized).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
