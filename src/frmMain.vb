@@ -250,6 +250,7 @@ Public Class frmMain
                     Case ".PNG"
                         gResizeImage.Save(gNewDirectory & Path.GetFileName(gPicture), System.Drawing.Imaging.ImageFormat.Png)
                 End Select
+                gResizeImage.Dispose()
 
             End If
 
