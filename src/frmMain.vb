@@ -43,6 +43,7 @@ Public Class frmMain
             Dim gPictures() As String
 
             lstPictures.Items.Clear()
+            ImageList.Images.Clear()
 
             If Directory.Exists(gPictureDirectory) = False Then
                 Exit Sub
@@ -66,8 +67,7 @@ Public Class frmMain
                     End Try
                     ImageList.Images.Add(gNewImage)
                     lstItem = New ListViewItem
-                    ' ImageList is never cleared, so the index is taken from the count right after
-                    ' each Add.
+                    ' The index is taken from the count right after each Add.
                     lstItem.ImageIndex = ImageList.Images.Count - 1
                     lstItem.Name = gPicture
                     lstItem.Text = Path.GetFileName(gPicture)
