@@ -387,13 +387,13 @@ Public Class frmMain
                 End
             End If
 
-            If Not CmdLine Is Nothing And CmdLine.Substring(0, 2) = "/c" Then
+            If Not CmdLine Is Nothing And CmdLine.StartsWith("/c") Then
                 'resize images
                 gOptionC = True
             End If
 
             ' /i writes the menu entry and exits without showing the form.
-            If Not CmdLine Is Nothing And CmdLine.Substring(0, 2) = "/i" Then
+            If Not CmdLine Is Nothing And CmdLine.StartsWith("/i") Then
                 'install context menu only
                 InstallContext()
                 End
