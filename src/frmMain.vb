@@ -86,7 +86,7 @@ Public Class frmMain
     ''' Adds a trailing directory separator unless one is already there, so a root such as C:\ does
     ''' not get two. gValue must not be empty, or Substring gets a negative start.
     ''' </summary>
-    Private Function z_gGetSlash(ByVal gValue As String) As String
+    Private Function AddSlash(ByVal gValue As String) As String
 
         If gValue.Substring(gValue.Length - 1, 1) = Path.DirectorySeparatorChar Then
             Return gValue
@@ -145,10 +145,10 @@ Public Class frmMain
 
         ' Tries Resized, then Resized1, Resized2 and so on, so earlier output is never
         ' overwritten. The folder is only created once a picture is resized.
-        gNewDirectory = z_gGetSlash(gdirectory) & "Resized"
+        gNewDirectory = AddSlash(gdirectory) & "Resized"
         Do While Directory.Exists(gNewDirectory) = True
             gIterator += 1
-            gNewDirectory = z_gGetSlash(gdirectory) & "Resized" & gIterator.ToString
+            gNewDirectory = AddSlash(gdirectory) & "Resized" & gIterator.ToString
         Loop
         ' File names are appended directly at save time, so the path must end in a separator.
         gNewDirectory = gNewDirectory & Path.DirectorySeparatorChar
