@@ -286,7 +286,7 @@ Public Class frmMain
             regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...", True)
             regKey.CreateSubKey("command")
             regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Folder\shell\Resize all pictures...\command", True)
-            regKey.SetValue("", Chr(34) & Application.ExecutablePath.ToString & Chr(34) & " /c " & Chr(34) & "%1" & Chr(34))
+            regKey.SetValue("", ControlChars.Quote & Application.ExecutablePath & ControlChars.Quote & " /c " & ControlChars.Quote & "%1" & ControlChars.Quote)
             regKey.Close()
         Catch ex As Exception
 
