@@ -4,7 +4,6 @@ Public Class frmMain
 
     Private Sub btnDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDirectory.Click
 
-        Dim r As DialogResult
         Try
             If txtDirectory.Text = "" Then
                 Directories.SelectedPath = Environment.GetFolderPath(System.Environment.SpecialFolder.MyPictures)
@@ -14,8 +13,7 @@ Public Class frmMain
         Catch ex As Exception
 
         End Try
-        r = Directories.ShowDialog
-        If r = Windows.Forms.DialogResult.OK Then
+        If Directories.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtDirectory.Text = Directories.SelectedPath
         End If
 
