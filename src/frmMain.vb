@@ -185,14 +185,14 @@ Public Class frmMain
                         ' Example: 4000 x 3000 with width 2000 gives 3000 / 4000 * 2000 = 1500.
                         ' The / operator divides as Double, and CInt rounds to the nearest whole
                         ' number.
-                        gOutputHeight = CInt(gInputHeight / gInputWidth * Convert.ToDouble(iLandscapeWidth.Value))
+                        gOutputHeight = CInt(gInputHeight / gInputWidth * iLandscapeWidth.Value)
                     End If
                     If iLandscapeHeight.Value > 0 And iLandscapeWidth.Value = 0 Then
                         'resize height and maintain aspect ratio
                         gOutputHeight = Convert.ToInt32(iLandscapeHeight.Value)
                         ' Example: 4000 x 3000 with height 1000 gives 4000 / 3000 * 1000 = 1333.3,
                         ' stored as 1333.
-                        gOutputWidth = CInt(gInputWidth / gInputHeight * Convert.ToDouble(iLandscapeHeight.Value))
+                        gOutputWidth = CInt(gInputWidth / gInputHeight * iLandscapeHeight.Value)
                     End If
                     ' With both sides set the image is stretched to exactly that size, and its
                     ' proportions are not kept.
@@ -206,12 +206,12 @@ Public Class frmMain
                         'resize width and maintain aspect ratio
                         gOutputWidth = Convert.ToInt32(iPortraitWidth.Value)
                         ' Example: 3000 x 4000 with width 1500 gives 4000 / 3000 * 1500 = 2000.
-                        gOutputHeight = CInt(gInputHeight / gInputWidth * Convert.ToDouble(iPortraitWidth.Value))
+                        gOutputHeight = CInt(gInputHeight / gInputWidth * iPortraitWidth.Value)
                     End If
                     If iPortraitHeight.Value > 0 And iPortraitWidth.Value = 0 Then
                         'resize height and maintain aspect ratio
                         gOutputHeight = Convert.ToInt32(iPortraitHeight.Value)
-                        gOutputWidth = CInt(gInputWidth / gInputHeight * Convert.ToDouble(iPortraitHeight.Value))
+                        gOutputWidth = CInt(gInputWidth / gInputHeight * iPortraitHeight.Value)
                     End If
                     If iPortraitHeight.Value > 0 And iPortraitWidth.Value > 0 Then
                         gOutputWidth = Convert.ToInt32(iPortraitWidth.Value)
